@@ -87,8 +87,7 @@ Public Module Program
         For Each xPlugin As X10Interfaces.IPlugin In xPlugins
             If xPlugin.HasOptionWindow Then
                 Dim xButton As New Button With {.Text = xPlugin.PluginName, .AutoSize = True}
-                Dim xShown As X10Interfaces.IPlugin = xPlugin
-                AddHandler xButton.Click, Sub() xShown.ShowOptions()
+                AddHandler xButton.Click, Sub() xPlugin.ShowOptions()
                 xButtons.Controls.Add(xButton)
             End If
         Next
