@@ -2,7 +2,7 @@ Public Class frmTestCenter
 
     Private TheHost As X10Interfaces.IHost
     Private MyCls As clsTestCenter
-    Private LastAction As X10Interfaces.StrucAction
+    Private LastAction As X10Interfaces.StrucAction?
     Private OutputPlugins As X10Interfaces.OutputPluginCollection
     ''' <summary>
     ''' Parallel to lstOutputPlugins.Items, so the ID at position i belongs to the name in row i;
@@ -71,7 +71,8 @@ Public Class frmTestCenter
     End Sub
 
     Private Sub cmdErneutTesten_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdErneutTesten.Click
-        TheHost.ExecuteSingleAction(LastAction)
+        If LastAction Is Nothing Then Return
+        TheHost.ExecuteSingleAction(LastAction.Value)
     End Sub
 
     Private Sub lstActions_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstActions.DoubleClick

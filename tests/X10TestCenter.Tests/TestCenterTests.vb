@@ -125,6 +125,7 @@ Public Class TestCenterTests
     <Fact>
     Public Sub J4_J5_TestingRunsTheChosenActionOfThePluginWithThatIDAndRepeatsIt()
         Plugin.ShowOptions()
+        Press("cmdErneutTesten")
         Choose(1, 1)
         Press("cmdTesten")
         Dim xExpected As New X10Interfaces.StrucAction With {.PluginID = 0, .ActionID = 1}
